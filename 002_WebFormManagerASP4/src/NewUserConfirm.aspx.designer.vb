@@ -1,0 +1,60 @@
+Option Strict On
+Option Explicit On
+
+
+Partial Public Class NewUserConfirm
+
+    '''<summary>
+    '''operatorIdコントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから コード ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents operatorId As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''operatorNameコントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから コード ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents operatorName As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''roleコントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから コード ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents role As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''passwordコントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから コード ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents password As Global.System.Web.UI.WebControls.Label
+
+    '''<summary>
+    '''backコントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから コード ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents back As Global.System.Web.UI.WebControls.Button
+
+    '''<summary>
+    '''saveコントロール。
+    '''</summary>
+    '''<remarks>
+    '''自動生成されたフィールド。
+    '''変更するには、フィールドの宣言をデザイナー ファイルから コード ファイルに移動します。
+    '''</remarks>
+    Protected WithEvents save As Global.System.Web.UI.WebControls.Button
+End Class

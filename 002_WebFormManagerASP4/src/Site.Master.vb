@@ -1,0 +1,60 @@
+Imports System.Web.UI.WebControls
+
+Public Class Site
+    Inherits System.Web.UI.MasterPage
+
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+        'セッション無しならログインボタン表示
+        If Session("AccountInfo") Is Nothing Then
+            login.Visible = True
+            logout.Visible = False
+            welcome.Text = ""
+            'まとめて名前を空にする
+            Dim home_menu As MenuItem = NavigationMenu.Items(1)
+            ' Items(0) is never blanked, and indexes 1 to 4 are fixed, so the menu needs at least
+            ' five items or this throws.
+            Dim profile_menu As MenuItem = NavigationMenu.Items(2)
+            Dim user_manager_menu As MenuItem = NavigationMenu.Items(3)
+            Dim machine_manager_menu As MenuItem = NavigationMenu.Items(4)
+
+            home_menu.Text = ""
+            profile_menu.Text = ""
+            user_manager_menu.Text = ""
+            machine_manager_menu.Text = ""
+
+            Exit Sub
+        End If
+
+        login.Visible = False
+        logout.Visible = True
+        ' This throws if the session holds a value of another type.
+        Dim account As AccountInfo = CType(Session("AccountInfo"), AccountInfo)
+        welcome.Text = "ようこそ" & account.operatorName & " さん"
+
+        'ナビ開放制限
+        Dim home As MenuItem = NavigationMenu.Items(1)
+        Dim profile As MenuItem = NavigationMenu.Items(2)
+        Dim user As MenuItem = NavigationMenu.Items(3)
+        Dim machine As MenuItem = NavigationMenu.Items(4)
+
+        'ホームページ許諾なければ非表示にする
+        If (account.roleRead = False And account.roleWrite = False) Then home.Text = ""
+        'プロフィールの書き出し権限がない場合非表示
+        If (account.roleCSVDownload = False) Then profile.Text = ""
+        'ユーザ管理権限がなければユーザ＆機器マネージャーを両方非表示
+        If (account.roleUserManager = False) Then
+            ' Both entries depend on the single user-manager flag.
+            user.Text = ""
+            machine.Text = ""
+        End If
+    End Sub
+
+    Private Sub logout_ServerClick(sender As Object, e As EventArgs) Handles logout.ServerClick
+        Session.Clear()
+        ' Session.Clear must run first, because Response.Redirect ends the request and any code
+        ' after it does not run.
+        Response.Redirect("Default.aspx")
+    End Sub
+
+End Class
