@@ -1,0 +1,1 @@
+<%@ Application Inherits="WebFormASP4.Global_asax" %>

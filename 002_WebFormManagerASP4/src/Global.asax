@@ -1,0 +1,1 @@
+<%@ Application Inherits="WebFormManagerASP4.Global_asax" %>
