@@ -8,7 +8,6 @@ Imports WebFormManagerASP4
 ''' </summary>
 Public Module Operators
     Public Const Password As String = "Passw0rd1"
-    Private Serial As Integer
 
     Public Function Db() As WebFormDBDataContext
         Return New WebFormDBDataContext(Environment.GetEnvironmentVariable("WEBFORM_DB"))
@@ -20,9 +19,7 @@ Public Module Operators
 
     ''' <summary>A new operator with these roles ("1,3") and a password already changed; returns its ID.</summary>
     Public Function Create(roles As String, Optional initial As Boolean = False) As String
-        Serial += 1
-        Dim id = "t" & (DateTime.Now.Ticks Mod 100000000).ToString() & Serial.ToString()
-        id = id.Substring(0, Math.Min(10, id.Length))
+        Dim id = "t" & Guid.NewGuid().ToString("N").Substring(0, 9)
         Using context = Db()
             context.insertUserMst(id, Hash(Password), "試験" & id, roles, roles)
             If Not initial Then context.updatePassword(id, False, Hash(Password))

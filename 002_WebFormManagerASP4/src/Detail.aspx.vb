@@ -103,7 +103,7 @@ Public Class Detail
         ' Clears any new status and comment left in session from an earlier change before opening
         ' the status-change screen.
         Session("StatusChangeNewStatus") = Nothing
-        Session("StatusChangeNewComment") = Nothing
+        Session("StatusChangeComment") = Nothing
         Response.Redirect("StatusChange.aspx")
     End Sub
 End Class

@@ -110,7 +110,7 @@ Public Class Status
         dataList.PageIndex = page
         ' The app setting must hold an integer, or CInt throws.
         dataList.PageSize = CInt(Util.GetAppSetting("PageSizeRequestList"))
-        dataList.DataSource = dbModelRequestData.RequestData
+        dataList.DataSource = dbModelRequestData.RequestData.ToList()
 
         dataList.DataBind()
 

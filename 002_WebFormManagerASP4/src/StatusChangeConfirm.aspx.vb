@@ -37,7 +37,7 @@ Public Class StatusChangeConfirm
         Dim accountInfo As AccountInfo = Session("AccountInfo")
         Try
             ' Both status codes are saved together with their names for kind "3".
-            dbContext.insertStatusHistory(Session("StatusChangeSeqId"), Session("StatusChangeOldStatus"), Util.GetDataName("3", Session("StatusChangeOldStatus")), Session("StatusChangeNewStatus"), Util.GetDataName("3", Session("StatusChangeNewStatus")), Session("StatusChangeComment"), accountInfo.operatorId)
+            dbContext.insertStatusHistory(CInt(Session("StatusChangeSeqId")), CInt(Session("StatusChangeOldStatus")), Util.GetDataName("3", Session("StatusChangeOldStatus")), CInt(Session("StatusChangeNewStatus")), Util.GetDataName("3", Session("StatusChangeNewStatus")), Session("StatusChangeComment"), accountInfo.operatorId)
             dbContext.SubmitChanges()
         Catch ex As Exception
             ' The redirect skips the clearing below, so on any failure the session values remain
