@@ -40,7 +40,7 @@ Public Class UserManager
         ' A missing or non-numeric PageSizeUserList setting throws here. With 20 rows per page,
         ' page index 2 shows rows 41 to 60.
         userList.PageSize = CType(Util.GetAppSetting("PageSizeUserList"), Integer)
-        userList.DataSource = dbModel.UserMst
+        userList.DataSource = dbModel.UserMst.ToList()
         userList.DataBind()
 
     End Sub
