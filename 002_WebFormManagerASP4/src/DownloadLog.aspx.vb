@@ -96,7 +96,7 @@ Public Class DownloadLog
         ' Paging works inside the rows kept by Take. For example, a limit of 100 with a page size
         ' of 20 gives 5 pages. CInt throws if the setting is missing or not numeric.
         downloadLogList.PageSize = CInt(Util.GetAppSetting("PageSizeDownloadLogList"))
-        downloadLogList.DataSource = dbModel.DownloadLog
+        downloadLogList.DataSource = dbModel.DownloadLog.ToList()
         downloadLogList.DataBind()
     End Sub
 

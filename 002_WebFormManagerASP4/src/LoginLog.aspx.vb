@@ -64,7 +64,7 @@ Partial Public Class LoginLog
                                 ).Take(viewCount.SelectedValue)
         loginLogList.PageIndex = page
         loginLogList.PageSize = Util.GetAppSetting("PageSizeLoginLogList")
-        loginLogList.DataSource = dbModel.LoginLog
+        loginLogList.DataSource = dbModel.LoginLog.ToList()
         loginLogList.DataBind()
     End Sub
 
