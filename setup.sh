@@ -27,7 +27,8 @@ write_registry() { # key path below HKLM (lower case), then name=value pairs
   { echo "<values>"; for kv in "$@"; do echo "<value name=\"${kv%%=*}\" type=\"string\">${kv#*=}</value>"; done; echo "</values>"; } > "$dir/values.xml"
 }
 
-start_database() {
+start_database() { # reuse: keep a database that another start.sh already serves
+  [ "$1" = reuse ] && (echo > /dev/tcp/127.0.0.1/14330) 2>/dev/null && return 0
   write_registry software/priralin.jp/env Label=DEV
   bash "$ROOT/db/start.sh"
 }
@@ -71,6 +72,11 @@ CONF
   echo "$name site did not start (see $RUN/fastcgi-$name.log)" >&2; return 1
 }
 
+stop_site() { # entry|manager; the database too once no site is left
+  for f in "$RUN/nginx-$1.pid" "$RUN/fastcgi-$1.pid"; do [ -f "$f" ] && kill "$(cat "$f")" 2>/dev/null; rm -f "$f"; done
+  ls "$RUN"/fastcgi-*.pid >/dev/null 2>&1 || stop_all
+}
+
 stop_all() {
   for f in "$RUN"/nginx-*.pid; do [ -f "$f" ] && kill "$(cat "$f")" 2>/dev/null; done
   for f in "$RUN"/fastcgi-*.pid; do [ -f "$f" ] && kill "$(cat "$f")" 2>/dev/null; done
@@ -78,7 +84,7 @@ stop_all() {
   rm -f "$RUN"/*.pid
 }
 
-setup() {
+setup() { # [reuse]
   mkdir -p "$RUN"
-  install_packages && build && start_database
+  install_packages && build && start_database "$1"
 }

@@ -6,7 +6,7 @@ case "$1" in
   manager) url=http://127.0.0.1:8082/Login.aspx ;;
   *) echo "usage: $0 entry|manager" >&2; exit 2 ;;
 esac
-trap stop_all EXIT
-setup && start_site "$1" || exit 1
+trap 'stop_site $1' EXIT
+setup reuse && start_site "$1" || exit 1
 echo "Serving $url (Ctrl+C stops it)"
 wait
