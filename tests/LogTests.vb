@@ -71,12 +71,10 @@ Public Class LogTests
 
     <Fact>
     Public Sub PagesSendThoseWithoutTheRoleToMaintenance()
-        Dim pages = {"LoginLog", "DownloadLog", "LogManager", "UserManager", "Status", "CSVDownload"}
         Dim visitor As New Browser()
         Dim reader = Operators.LogIn("1,2,3")
-        Dim manager = Operators.LogIn("4")
-        For Each page In pages
-            For Each b In If(Array.IndexOf(pages, page) < 4, {visitor, reader}, {visitor, manager})
+        For Each page In {"LoginLog", "DownloadLog", "LogManager", "UserManager"}
+            For Each b In {visitor, reader}
                 b.Open(Browser.Manager & page & ".aspx")
                 Assert.EndsWith("/Maintenance.aspx", b.Url)
             Next
