@@ -55,7 +55,7 @@ Partial Public Class LoginLog
         End If
         ' The page class itself is the LINQ to SQL entity for dbo.LoginLog. Contains becomes a
         ' substring match. Take runs after ordering, so only the newest N rows by login date are
-        ' kept, and paging splits those N. The query runs when DataBind enumerates it.
+        ' kept, and paging splits those N. The query runs when ToList reads it for the grid.
         dbModel.LoginLog = (From t In dbContext.GetTable(Of LoginLog)() _
                                 Order By t.LOGIN_DATE Descending _
                                 Where (operatorId.Text = "" OrElse t.OPERATOR_ID.Contains(operatorId.Text)) _
