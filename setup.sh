@@ -29,7 +29,10 @@ write_registry() { # key path below HKLM (lower case), then name=value pairs
 
 start_database() { # reuse: keep a database that another start.sh already serves
   [ "$1" = reuse ] && (echo > /dev/tcp/127.0.0.1/14330) 2>/dev/null && return 0
+  local seed=WebFormASP4SeedKey
   write_registry software/priralin.jp/env Label=DEV
+  write_registry software/priralin.jp/webformasp4/db DBServer=127.0.0.1 DBPort=14330 DBName=WebFormASP4 DBUser=webform \
+    DBEncryptedSeedKey=$seed DBEncryptedPassword="$(printf %s WebForm_dev1 | openssl enc -des-ede-ecb -K "$(printf %s $seed | md5sum | cut -c1-32)" -a)"
   bash "$ROOT/db/start.sh"
 }
 

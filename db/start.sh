@@ -1,6 +1,6 @@
 #!/bin/bash
-# Starts PostgreSQL (.run/pg, port 5433) with a fresh WebFormASP4 database, the SQL Server
-# stand-in (port 14330) in front of it, and writes the registry key that the sites read.
+# Starts PostgreSQL (.run/pg, port 5433) with a fresh WebFormASP4 database and the SQL Server
+# stand-in (port 14330) in front of it.
 # Run as root from the repository root.
 set -e
 cd "$(dirname "$0")/.."
@@ -20,11 +20,3 @@ setsid dotnet stubs/SqlServer/bin/Release/net10.0/SqlServer.dll 14330 127.0.0.1 
 echo $! > .run/sqlserver.pid
 for i in $(seq 60); do (echo > /dev/tcp/127.0.0.1/14330) 2>/dev/null && break; sleep 0.5; done
 (echo > /dev/tcp/127.0.0.1/14330) 2>/dev/null || { echo "SQL Server stand-in did not start, see .run/sqlserver.log" >&2; exit 1; }
-
-SEED=WebFormASP4SeedKey
-ENC=$(printf %s WebForm_dev1 | openssl enc -des-ede-ecb -K "$(printf %s "$SEED" | md5sum | cut -c1-32)" -a)
-KEY=/etc/mono/registry/LocalMachine/software/priralin.jp/webformasp4/db
-mkdir -p $KEY
-cat > $KEY/values.xml <<XML
-<values><value name="DBServer" type="string">127.0.0.1</value><value name="DBPort" type="string">14330</value><value name="DBName" type="string">WebFormASP4</value><value name="DBUser" type="string">webform</value><value name="DBEncryptedSeedKey" type="string">$SEED</value><value name="DBEncryptedPassword" type="string">$ENC</value></values>
-XML
