@@ -44,6 +44,8 @@ Public Class RequestTests
         b.Open(Browser.Manager & "Status.aspx")
         Assert.Equal({b0, a}, Search(b, "seiKanji", sei))
         Assert.Equal({a}, Search(b, "seqId", a.ToString()))
+        Assert.Empty(Search(b, "seqId", "9999999999"))
+        Assert.NotNull(b.Value("seqId"))
         Assert.Equal({b0}, Search(b, "email", mailB))
         Assert.Equal({b0}, Search(b, "seiKanji", sei, "meiKanji", "次郎"))
         Assert.Equal({a}, Search(b, "seiKanji", sei, "seiKana", "テスト", "meiKana", "ハナコ"))
@@ -95,6 +97,8 @@ Public Class RequestTests
         Assert.Equal(20, Search(b, "seiKanji", sei).Length)
         b.PostBack("ctl00$MainContent$dataList", "Page$2")
         Assert.Single(Listed(b))
+        b.Submit("__EVENTTARGET", "ctl00$MainContent$dataList", "__EVENTARGUMENT", "Page$1", "toDate", "x")
+        Assert.Contains("終了日付の形式が不正です", b.Html)
         Assert.Equal(10, Search(b, "seiKanji", sei, "viewCount", "10").Length)
         Assert.DoesNotContain("Page$2", b.Html)
     End Sub

@@ -52,7 +52,7 @@ Partial Class CSVDownload
         Try
             ' This only builds the query; it runs against the database at each Count() and at the
             ' loop below.
-            requestDataModel.RequestData = From t In db.GetTable(Of RequestData)() Select t Where t.REQUEST_DATE >= fromDateParse AndAlso t.REQUEST_DATE <= toDateParse
+            requestDataModel.RequestData = From t In db.GetTable(Of RequestData)() Select t Where t.REQUEST_DATE >= fromDateParse AndAlso t.REQUEST_DATE < toDateParse
         Catch ex As Exception
             Response.Redirect("Maintenance.aspx")
         End Try

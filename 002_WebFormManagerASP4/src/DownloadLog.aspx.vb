@@ -90,7 +90,7 @@ Public Class DownloadLog
                         Where (operatorId.Text = "" _
                             OrElse t.OPERATOR_ID.Contains(operatorId.Text)) _
                             AndAlso (fromDate.Text = "" OrElse t.DOWNLOAD_DATE >= fromDateParsed) _
-                            AndAlso (toDate.Text = "" OrElse t.DOWNLOAD_DATE <= toDateParsed)).Take(CInt(viewCount.SelectedValue))
+                            AndAlso (toDate.Text = "" OrElse t.DOWNLOAD_DATE < toDateParsed)).Take(CInt(viewCount.SelectedValue))
 
         downloadLogList.PageIndex = pageIndex
         ' Paging works inside the rows kept by Take. For example, a limit of 100 with a page size
@@ -158,7 +158,9 @@ Public Class DownloadLog
     ' ページインデックスが変わった時のイベント処理を行う
     '
     Private Sub downloadLogList_PageIndexChanging(sender As Object, e As GridViewPageEventArgs) Handles downloadLogList.PageIndexChanging
-        ' The query is run again for every page change.
+        ' The query is run again for every page change, from the boxes as they stand now.
+        Page.Validate()
+        If Page.IsValid = False Then Exit Sub
         GridViewBind(e.NewPageIndex)
     End Sub
 

@@ -50,7 +50,7 @@ Partial Public Class LoginLog
         Dim toDateValue As DateTime = DateTime.MaxValue
         If Not toDate.Text = "" Then
             ' One day is added so the whole end day is included. A to-date of day D bounds logins
-            ' at D+1 00:00.
+            ' before D+1 00:00.
             toDateValue = DateTime.Parse(toDate.Text).AddDays(1)
         End If
         ' The page class itself is the LINQ to SQL entity for dbo.LoginLog. Contains becomes a
@@ -60,7 +60,7 @@ Partial Public Class LoginLog
                                 Order By t.LOGIN_DATE Descending _
                                 Where (operatorId.Text = "" OrElse t.OPERATOR_ID.Contains(operatorId.Text)) _
                                 AndAlso (fromDate.Text = "" OrElse t.LOGIN_DATE >= fromDateValue) _
-                                AndAlso (toDate.Text = "" OrElse t.LOGIN_DATE <= toDateValue) _
+                                AndAlso (toDate.Text = "" OrElse t.LOGIN_DATE < toDateValue) _
                                 ).Take(viewCount.SelectedValue)
         loginLogList.PageIndex = page
         loginLogList.PageSize = Util.GetAppSetting("PageSizeLoginLogList")
@@ -106,7 +106,10 @@ Partial Public Class LoginLog
     End Sub
 
     Private Sub loginLogList_PageIndexChanging(ByVal sender As Object, ByVal e As GridViewPageEventArgs) Handles loginLogList.PageIndexChanging
-        ' This rebinds from the current box values, not from those of the last search.
+        ' This rebinds from the current box values, not from those of the last search, so they
+        ' are validated first.
+        Page.Validate()
+        If Not Page.IsValid Then Return
         GridViewBind(e.NewPageIndex)
     End Sub
 

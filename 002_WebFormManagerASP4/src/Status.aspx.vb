@@ -31,6 +31,8 @@ Public Class Status
     ''' search.
     ''' </summary>
     Private Sub dataList_PageIndexChanging(sender As Object, e As GridViewPageEventArgs) Handles dataList.PageIndexChanging
+        Page.Validate()
+        If Not Page.IsValid Then Exit Sub
         GridViewBind(e.NewPageIndex)
     End Sub
 
@@ -49,9 +51,9 @@ Public Class Status
 
         ' The default 0 is never compared, since the condition tests seqId.Text first. The same
         ' holds for the date defaults below.
-        Dim seqIdInt As Integer = 0
+        Dim seqIdInt As Long = 0
         If seqId.Text <> "" Then
-            seqIdInt = CInt(seqId.Text)
+            seqIdInt = CLng(seqId.Text)
         End If
 
         Dim fromDateDateTime As Date = Date.MinValue
@@ -62,8 +64,8 @@ Public Class Status
         Dim toDateDateTime As Date = Date.MaxValue
         If toDate.Text <> "" Then
             ' Adding one day makes the end date inclusive: an entry of day D becomes midnight of
-            ' day D+1, so requests at any time on D still match. Because the test is <=, a request
-            ' at exactly that midnight also matches.
+            ' day D+1, so requests at any time on D still match. The test is <, so a request at
+            ' exactly that midnight does not.
             toDateDateTime = DateTime.Parse(toDate.Text).AddDays(1)
         End If
 
@@ -100,7 +102,7 @@ Public Class Status
                                                                        Or (t.REQUEST_DATE >= fromDateDateTime) _
                                                                ) _
                                                            And ((toDate.Text = "") _
-                                                                       Or (t.REQUEST_DATE <= toDateDateTime) _
+                                                                       Or (t.REQUEST_DATE < toDateDateTime) _
                                                                ) _
                                                      Order By t.REQUEST_DATE Descending _
                                                      Select t).Take(CInt(viewCount.SelectedValue))
