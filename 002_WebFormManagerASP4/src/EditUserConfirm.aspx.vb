@@ -18,6 +18,11 @@ Public Class EditUserConfirm
             Response.Redirect("Maintenance.aspx")
         End If
 
+        ' Without the entries (opened directly, or after a save cleared them) there is nothing to show.
+        If Session("EditUserRole") Is Nothing Then
+            Response.Redirect("Maintenance.aspx")
+        End If
+
         ' The name is typed by the user, so it is HTML-encoded before display.
         operatorId.Text = Util.GetHtmlEncode(Session("EditUserOperatorId"))
         operatorName.Text = Util.GetHtmlEncode(Session("EditUserOperatorName"))

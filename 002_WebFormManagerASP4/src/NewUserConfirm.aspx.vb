@@ -15,6 +15,11 @@ Public Class NewUserConfirm
             Response.Redirect("Maintenance.aspx")
         End If
 
+        '入力情報がない場合は、システムメンテナンス画面に遷移
+        If Session("NewUserRole") Is Nothing Then
+            Response.Redirect("Maintenance.aspx")
+        End If
+
         operatorId.Text = Util.GetHtmlEncode(CStr(Session("NewUserOperatorId")))
         operatorName.Text = Util.GetHtmlEncode(CStr(Session("NewUserOperatorName")))
 

@@ -43,6 +43,8 @@ Public Class StatusChangeConfirm
             ' The redirect skips the clearing below, so on any failure the session values remain
             ' for a retry.
             Response.Redirect("Maintenance.aspx")
+        Finally
+            dbContext.Dispose()
         End Try
 
         ' Clearing the new status makes the next StatusChange visit start from the old status
