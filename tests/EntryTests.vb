@@ -70,7 +70,7 @@ Public Class EntryTests
                 "email2", New String("a"c, 40) & "@example.jp", "wmnum", code)
         s = Summary(b)
         Assert.Contains("名（漢字）に全角アルファベットは使えません", s)
-        Assert.Contains("メールアドレスは必須項目です", s)
+        Assert.Contains("メールアドレスは50文字以内で入力してください", s)
         Assert.DoesNotContain("姓（漢字）", s)
     End Sub
 

@@ -62,8 +62,8 @@ Public Class Entry
             cusValWatermark.ErrorMessage = "画像認証コードが間違っています"
 
             '正規表現の設定
-            regValSeiKana.ValidationExpression = "^[ ]*[ァ-ヶ|ー]+[ ]*$"   '<- 先頭後続空白許容
-            regValMeiKana.ValidationExpression = "^[ ]*[ァ-ヶ|ー]+[ ]*$"
+            regValSeiKana.ValidationExpression = "^[ ]*[ァ-ヶー]+[ ]*$"   '<- 先頭後続空白許容
+            regValMeiKana.ValidationExpression = "^[ ]*[ァ-ヶー]+[ ]*$"
             regValSeiKana2.ValidationExpression = "^[ ]*.{1,20}[ ]*$"
             regValMeiKana2.ValidationExpression = "^[ ]*.{1,20}[ ]*$"
             regValEmail1.ValidationExpression = "^[a-zA-Z_0-9]+([-+.][a-zA-Z_0-9]+)*@[a-zA-Z_0-9]+([-.][a-zA-Z_0-9]+)*\.[a-zA-Z_0-9]+([-.][a-zA-Z_0-9]+)*$"
@@ -298,8 +298,11 @@ Public Class Entry
         'Validation Summaryの関係上、LabelではなくreqValEmail1をチェックする
         If Trim(email1.Text).Length > 50 Then
             ' The 50-character limit on the e-mail address is reported through reqValEmail1 so
-            ' that it appears in the ValidationSummary.
+            ' that it appears in the ValidationSummary, with its own message.
             reqValEmail1.IsValid = False
+            reqValEmail1.ErrorMessage = "メールアドレスは50文字以内で入力してください"
+        Else
+            reqValEmail1.ErrorMessage = "メールアドレスは必須項目です"
         End If
 
     End Sub

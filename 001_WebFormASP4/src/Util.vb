@@ -94,7 +94,9 @@ Public Class Util
         If regkey Is Nothing Then
             Return ""
         End If
-        Return regkey.GetValue(Value, "").ToString
+        Using regkey
+            Return regkey.GetValue(Value, "").ToString
+        End Using
     End Function
 
     'ドロップダウンの選択項目を追加する
@@ -219,8 +221,7 @@ Public Class Util
     End Function
     'カタカナ判定
     Public Shared Function IsKatakana(ByVal value As String) As Boolean
-        ' Inside brackets the | is literal, so "|" passes as katakana.
-        Dim Regex As New Regex("^[ァ-ヶ|ー]+$")
+        Dim Regex As New Regex("^[ァ-ヶー]+$")
         Return Regex.IsMatch(value)
     End Function
     '機種依存

@@ -18,6 +18,9 @@ Public Class watermark
         Response.ContentType = "image/jpeg"
         Dim ms As MemoryStream = New MemoryStream()
         bmp.Save(ms, ImageFormat.Jpeg)
+        f.Dispose()
+        g.Dispose()
+        bmp.Dispose()
         ms.Seek(0, SeekOrigin.Begin)
         Response.ContentType = "image/jpeg"
         Response.BinaryWrite(ms.ToArray())

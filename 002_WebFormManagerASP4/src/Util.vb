@@ -94,8 +94,10 @@ Public Class Util
             Return ""
         End If
         ' The default "" covers a missing value. Non-string registry values come back as their
-        ' ToString text.
-        Return RegKey.GetValue(Value, "").ToString()
+        ' ToString text. The key is closed on return.
+        Using RegKey
+            Return RegKey.GetValue(Value, "").ToString()
+        End Using
     End Function
 
     ''' <summary>
@@ -245,7 +247,7 @@ Public Class Util
     Public Shared Function IsKatakana(ByVal value As String) As Boolean
         ' At least one character is needed, so "" fails. Hiragana, half-width kana and ・ fall
         ' outside ァ-ヶ.
-        Dim rex As New Regex("^[ァ-ヶ|ー]+$")
+        Dim rex As New Regex("^[ァ-ヶー]+$")
         Return rex.IsMatch(value)
     End Function
 
@@ -305,7 +307,7 @@ Public Class Util
     Public Shared Function ValidatePassword(pwd As String) As Boolean
 
         'Regex（６文字以上、２０文字以下、大文字を含む、小文字を含む、数字を含む）
-        Dim RexPwd As New Regex("^[a-z|A-Z|0-9]{6,20}$")
+        Dim RexPwd As New Regex("^[a-zA-Z0-9]{6,20}$")
         Dim RexNumber As New Regex("[0-9]")
         Dim RexSmall As New Regex("[a-z]")
         Dim RexBig As New Regex("[A-Z]")
