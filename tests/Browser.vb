@@ -44,9 +44,9 @@ Public Class Browser
         Return Submit(pairs.Concat({button, Value(button)}).ToArray())
     End Function
 
-    ''' <summary>Runs a __doPostBack link (LinkButton, grid pager) of the current page.</summary>
-    Public Function PostBack(target As String, Optional argument As String = "") As String
-        Return Submit("__EVENTTARGET", target, "__EVENTARGUMENT", argument)
+    ''' <summary>Runs a __doPostBack link (LinkButton, grid pager) of the current page, with the other fields changed as in Submit.</summary>
+    Public Function PostBack(target As String, argument As String, ParamArray pairs As String()) As String
+        Return Submit({"__EVENTTARGET", target, "__EVENTARGUMENT", argument}.Concat(pairs).ToArray())
     End Function
 
     ''' <summary>The full form name of a control given by its ID (ctl00$MainContent$id) or by its full name.</summary>

@@ -23,7 +23,7 @@ Public Class LogTests
         Assert.Equal(Numbered("s", 55, 36), Cells(b, "s\d\d"))
         b.PostBack("ctl00$MainContent$loginLogList", "Page$3")
         Assert.Equal(Numbered("s", 15, 6), Cells(b, "s\d\d"))
-        b.Submit("__EVENTTARGET", "ctl00$MainContent$loginLogList", "__EVENTARGUMENT", "Page$1", "fromDate", "x")
+        b.PostBack("ctl00$MainContent$loginLogList", "Page$1", "fromDate", "x")
         Assert.Contains("開始日付の形式が不正です", b.Html)
     End Sub
 
@@ -41,7 +41,7 @@ Public Class LogTests
         Assert.Equal(Numbered("f", 21, 2), Cells(b, "f\d\d"))
         b.PostBack("ctl00$MainContent$downloadLogList", "Page$2")
         Assert.Equal({"f01"}, Cells(b, "f\d\d"))
-        b.Submit("__EVENTTARGET", "ctl00$MainContent$downloadLogList", "__EVENTARGUMENT", "Page$1", "toDate", "x")
+        b.PostBack("ctl00$MainContent$downloadLogList", "Page$1", "toDate", "x")
         Assert.Contains("終了日付の形式が不正です", b.Html)
     End Sub
 

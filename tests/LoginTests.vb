@@ -37,7 +37,7 @@ Public Class LoginTests
         Assert.Equal({"トップ", "オペレータ管理", "ログ"}, Menu(b))
         b.Open(Browser.Manager & "LogManager.aspx")
         Assert.EndsWith("/LogManager.aspx", b.Url)
-        b.PostBack("ctl00$logout")
+        b.PostBack("ctl00$logout", "")
         Assert.EndsWith("/Default.aspx", b.Url)
         Assert.Equal({"トップ"}, Menu(b))
         b.Open(Browser.Manager & "LogManager.aspx")

@@ -97,7 +97,7 @@ Public Class RequestTests
         Assert.Equal(20, Search(b, "seiKanji", sei).Length)
         b.PostBack("ctl00$MainContent$dataList", "Page$2")
         Assert.Single(Listed(b))
-        b.Submit("__EVENTTARGET", "ctl00$MainContent$dataList", "__EVENTARGUMENT", "Page$1", "toDate", "x")
+        b.PostBack("ctl00$MainContent$dataList", "Page$1", "toDate", "x")
         Assert.Contains("終了日付の形式が不正です", b.Html)
         Assert.Equal(10, Search(b, "seiKanji", sei, "viewCount", "10").Length)
         Assert.DoesNotContain("Page$2", b.Html)
