@@ -9,7 +9,7 @@ Public Class Confirm
 
         ' Only a session marked for the confirm step may view this page; any other value sends the
         ' visitor to Entry.aspx, and Redirect ends the response so nothing below runs.
-        If Session.Item("PID") <> "PIDCofirm" Then
+        If Session.Item(ScreenDef.sessionID_PID) <> ScreenDef.pageId_Confirm Then
             Response.Redirect("Entry.aspx")
         End If
         Dim data As EntryData = DirectCast(Session.Item("entryData"), EntryData)
@@ -44,7 +44,7 @@ Public Class Confirm
     End Sub
 
     Protected Sub back_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles back.Click
-        Session.Item("PID") = "PIDEntry"
+        Session.Item(ScreenDef.sessionID_PID) = ScreenDef.pageId_Entry
         Response.Redirect("Entry.aspx")
     End Sub
 
@@ -91,7 +91,7 @@ Public Class Confirm
             Response.Redirect("Maintenance.aspx")
         End Try
         ' Reached only after the insert and submit succeed.
-        Session.Item("PID") = "PIDThankyou"
+        Session.Item(ScreenDef.sessionID_PID) = ScreenDef.pageId_Thankyou
         Response.Redirect("Thankyou.aspx")
     End Sub
 

@@ -190,7 +190,7 @@ Public Class Entry
 
         ' This entry is read back at page load to refill the form on a later first display.
         Session("entryData") = inputData
-        Session("PID") = "PIDCofirm"
+        Session(ScreenDef.sessionID_PID) = ScreenDef.pageId_Confirm
 
         Response.Redirect("Confirm.aspx")
     End Sub

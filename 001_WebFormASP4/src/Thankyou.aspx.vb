@@ -8,7 +8,7 @@ Public Class Thankyou
         siteLabel.Text = Util.GetSiteLabel()
 
         Response.CacheControl = "no-cache"
-        If (Session("PID") <> "PIDThankyou") Then
+        If (Session(ScreenDef.sessionID_PID) <> ScreenDef.pageId_Thankyou) Then
             Response.Redirect("Entry.aspx")
         End If
 
