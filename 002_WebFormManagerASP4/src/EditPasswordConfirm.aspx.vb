@@ -21,7 +21,7 @@ Public Class EditPasswordConfirm
 
         '画面表示
         operatorId.Text = Util.GetHtmlEncode(CStr(Session("EditPasswordOperatorId")))
-        password.Text = CStr(Util.GetMaskString(CStr(Session("EditPasswordPassword")), "*"))
+        password.Text = Util.GetMaskString(CStr(Session("EditPasswordPassword")), "*")
     End Sub
 
     Protected Sub save_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles save.Click

@@ -33,7 +33,7 @@ Public Class NewUserConfirm
         If role.EndsWith(",") Then role = role.Substring(0, role.Length - 1)
 
         Me.role.Text = role
-        password.Text = CStr(Util.GetMaskString(CStr(Session("NewUserPassword")), "*"))
+        password.Text = Util.GetMaskString(CStr(Session("NewUserPassword")), "*")
 
     End Sub
 

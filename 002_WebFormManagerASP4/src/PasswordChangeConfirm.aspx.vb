@@ -4,8 +4,8 @@ Public Class PasswordChangeConfirm
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         operatorId.Text = Util.GetHtmlEncode(CStr(Session("PasswordChangeOperatorId")))
-        oldPassword.Text = CStr(Util.GetMaskString(CStr(Session("PasswordChangeOldPassword")), "*"))
-        newPassword.Text = CStr(Util.GetMaskString(CStr(Session("PasswordChangeNewPassword")), "*"))
+        oldPassword.Text = Util.GetMaskString(CStr(Session("PasswordChangeOldPassword")), "*")
+        newPassword.Text = Util.GetMaskString(CStr(Session("PasswordChangeNewPassword")), "*")
 
     End Sub
 

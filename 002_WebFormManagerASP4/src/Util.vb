@@ -350,7 +350,7 @@ Public Class Util
     ''' <param name="mask">マスクに使用する文字（Default/*）</param>
     ''' <returns>マスク後の文字列</returns>
     ''' <remarks></remarks>
-    Public Shared Function GetMaskString(ByVal str As String, Optional mask As String = "*") As Object
+    Public Shared Function GetMaskString(ByVal str As String, Optional mask As String = "*") As String
         'バスワードの長さを取得する
         Dim iLen As Int32 = str.Length
 
