@@ -47,8 +47,8 @@ Public Class NewUserConfirm
     Protected Sub save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles save.Click
 
         'トランザクション実行
-        Dim db As String = Util.GetConnectionString()
-        Dim dc As New WebFormDBDataContext(db)
+        Dim connectionString As String = Util.GetConnectionString()
+        Dim dc As New WebFormDBDataContext(connectionString)
         Dim role As String = ""
         Dim keys As String() = Session("NewUserRole").ToString.Split(","c)
 

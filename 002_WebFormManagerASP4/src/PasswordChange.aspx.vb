@@ -43,8 +43,8 @@ Public Class PasswordChange
         Select Case val.ID
             Case cusValOldPassword.ID
                 'パスワード妥当性チェック
-                Dim db As String = Util.GetConnectionString()
-                Dim dc As New WebFormDBDataContext(db)
+                Dim connectionString As String = Util.GetConnectionString()
+                Dim dc As New WebFormDBDataContext(connectionString)
                 Dim dbDataModel As New DBModelUserMst()
                 dbDataModel.UserMst = _
                    From t In dc.GetTable(Of MstUser)()

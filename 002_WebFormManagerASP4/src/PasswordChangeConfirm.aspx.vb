@@ -20,8 +20,8 @@ Public Class PasswordChangeConfirm
     Protected Sub save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles save.Click
 
         'トランザクション実行
-        Dim db As String = Util.GetConnectionString()
-        Dim dc As New WebFormDBDataContext(db)
+        Dim connectionString As String = Util.GetConnectionString()
+        Dim dc As New WebFormDBDataContext(connectionString)
 
         Try
             '更新実行
