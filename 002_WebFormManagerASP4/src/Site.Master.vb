@@ -11,17 +11,17 @@ Public Class Site
             logout.Visible = False
             welcome.Text = ""
             'まとめて名前を空にする
-            Dim home_menu As MenuItem = NavigationMenu.Items(1)
+            Dim status_menu As MenuItem = NavigationMenu.Items(1)
             ' Items(0) is never blanked, and indexes 1 to 4 are fixed, so the menu needs at least
             ' five items or this throws.
-            Dim profile_menu As MenuItem = NavigationMenu.Items(2)
+            Dim csv_download_menu As MenuItem = NavigationMenu.Items(2)
             Dim user_manager_menu As MenuItem = NavigationMenu.Items(3)
-            Dim machine_manager_menu As MenuItem = NavigationMenu.Items(4)
+            Dim log_manager_menu As MenuItem = NavigationMenu.Items(4)
 
-            home_menu.Text = ""
-            profile_menu.Text = ""
+            status_menu.Text = ""
+            csv_download_menu.Text = ""
             user_manager_menu.Text = ""
-            machine_manager_menu.Text = ""
+            log_manager_menu.Text = ""
 
             Exit Sub
         End If
@@ -33,20 +33,20 @@ Public Class Site
         welcome.Text = "ようこそ" & account.operatorName & " さん"
 
         'ナビ開放制限
-        Dim home As MenuItem = NavigationMenu.Items(1)
-        Dim profile As MenuItem = NavigationMenu.Items(2)
+        Dim status As MenuItem = NavigationMenu.Items(1)
+        Dim csvDownload As MenuItem = NavigationMenu.Items(2)
         Dim user As MenuItem = NavigationMenu.Items(3)
-        Dim machine As MenuItem = NavigationMenu.Items(4)
+        Dim logManager As MenuItem = NavigationMenu.Items(4)
 
-        'ホームページ許諾なければ非表示にする
-        If (account.roleRead = False And account.roleWrite = False) Then home.Text = ""
-        'プロフィールの書き出し権限がない場合非表示
-        If (account.roleCSVDownload = False) Then profile.Text = ""
-        'ユーザ管理権限がなければユーザ＆機器マネージャーを両方非表示
+        '閲覧・編集権限がなければ申し込み状況を非表示にする
+        If (account.roleRead = False And account.roleWrite = False) Then status.Text = ""
+        'CSVダウンロード権限がない場合非表示
+        If (account.roleCSVDownload = False) Then csvDownload.Text = ""
+        'ユーザ管理権限がなければオペレータ管理とログを両方非表示
         If (account.roleUserManager = False) Then
             ' Both entries depend on the single user-manager flag.
             user.Text = ""
-            machine.Text = ""
+            logManager.Text = ""
         End If
     End Sub
 
