@@ -30,10 +30,10 @@ Public Class NewUser
                 ' Roles are saved as comma-joined item values, for example "1,3", and each
                 ' matching item is re-checked.
                 Dim values As String() = Session("NewUserRole").ToString.Split(","c)
-                For Each e1 As ListItem In role.Items
+                For Each item As ListItem In role.Items
                     For i As Integer = 0 To values.Length - 1
-                        If e1.Value = values(i) Then
-                            e1.Selected = True
+                        If item.Value = values(i) Then
+                            item.Selected = True
                         End If
                     Next
                 Next
@@ -56,16 +56,16 @@ Public Class NewUser
         Session("NewUserOperatorName") = operatorName.Text
         ' Selected values are joined with commas and the trailing comma is dropped: items 1 and 3
         ' give "1,3".
-        Dim s As String = ""
-        For Each e1 As ListItem In role.Items
-            If e1.Selected Then
-                s &= e1.Value & ","
+        Dim roles As String = ""
+        For Each item As ListItem In role.Items
+            If item.Selected Then
+                roles &= item.Value & ","
             End If
         Next
-        If s.EndsWith(",") Then
-            s = s.Substring(0, s.Length - 1)
+        If roles.EndsWith(",") Then
+            roles = roles.Substring(0, roles.Length - 1)
         End If
-        Session("NewUserRole") = s
+        Session("NewUserRole") = roles
         Session("NewUserPassword") = password1.Text
         Response.Redirect("NewUserConfirm.aspx")
     End Sub
@@ -116,8 +116,8 @@ Public Class NewUser
 
             Case Me.cusValRole.ID
                 Dim selected As Boolean = False
-                For Each e1 As ListItem In role.Items
-                    If e1.Selected Then
+                For Each item As ListItem In role.Items
+                    If item.Selected Then
                         selected = True
                         Exit For
                     End If
