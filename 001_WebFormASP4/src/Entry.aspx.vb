@@ -485,7 +485,6 @@ Public Class Entry
         ' The code is only created on a first display, so every failed postback is checked against
         ' the same code until the page is loaded again.
         Dim watermarkNo As String = Session("WaterMarkNo")
-        Dim result As Boolean
         '表示時のウォーターマークが無い場合は認証できない
         If String.IsNullOrEmpty(watermarkNo) Then
             cusValWatermark.IsValid = False
@@ -494,10 +493,9 @@ Public Class Entry
         '画像認証
         If wmnum.Text.Trim <> watermarkNo Then
             '5回間違えたらエラー画面に遷移（画面の再表示で新しいコードを生成する）
-            result = Is5time()
             ' Response.Redirect ends the request here, so the code must be removed from the
             ' session before it. A new code is only issued when the page is displayed again.
-            If result Then
+            If Is5time() Then
                 Session.Remove("WaterMarkNo")
                 Response.Redirect("WatermarkError.aspx")
             End If

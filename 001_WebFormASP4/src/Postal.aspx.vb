@@ -15,9 +15,6 @@ Public Partial Class Postal
             PostalAddress2.Text = ""
             PostalAddress3.Text = ""
         Else
-            Dim address1 As String
-            Dim address2 As String
-            Dim address3 As String
             Dim relativeFilePath As String
             relativeFilePath = Util.GetAppSetting("DataPostalXML")
             Dim path As String = HttpContext.Current.Server.MapPath(relativeFilePath)
@@ -28,13 +25,9 @@ Public Partial Class Postal
 
             ' Value reads the first match only, so duplicate codes show the first entry, and no
             ' match leaves the boxes empty.
-            address1 = custList.<address1>.Value
-            address2 = custList.<address2>.Value
-            address3 = custList.<address3>.Value
-
-            PostalAddress1.Text = address1
-            PostalAddress2.Text = address2
-            PostalAddress3.Text = address3
+            PostalAddress1.Text = custList.<address1>.Value
+            PostalAddress2.Text = custList.<address2>.Value
+            PostalAddress3.Text = custList.<address3>.Value
         End If
     End Sub
 End Class

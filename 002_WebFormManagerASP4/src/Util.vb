@@ -174,8 +174,7 @@ Public Class Util
     ''' <remarks></remarks>
     Public Shared Function GetConnectionString() As String
         If System.Web.HttpContext.Current.Session("SessionDBConnectionString") IsNot Nothing Then
-            Dim ConnectionString As String = CType(System.Web.HttpContext.Current.Session("SessionDBConnectionString"), String)
-            Return ConnectionString
+            Return CType(System.Web.HttpContext.Current.Session("SessionDBConnectionString"), String)
         Else
             Dim ConnectionRegKey As String = Util.GetAppSetting("DBConnectionRegKey")
             Dim DBServer As String = Util.GetRegValue(ConnectionRegKey, "DBServer")
